@@ -47,7 +47,7 @@ Public Class OperatingSystemHelper
             BaseController.CommonApplicationDataLocationOnly = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
             DebugInfo.Add("CommonApplicationDataLocationOnly: " & BaseController.CommonApplicationDataLocationOnly)
 
-            BaseController.ProgramFilesGalroLioLocation = Path.Combine(GetProgramFileLocation(), "ElveRix")
+            BaseController.ProgramFilesYesAccessibilityLocation = Path.Combine(GetProgramFileLocation(), "ElveRix")
 
             'Set the OsSystemFolerLocation
             If BaseController.isOperatingSystem64Bit Then

@@ -158,7 +158,7 @@ Public Class WizardForm
           IOHelper.CreateDirectory(BaseController.NetworkSharePath)
           IOHelper.CreateDirectory(BaseController.NetworkSharePath + "\Student Records")
           txtUserDataLocation.Text = BaseController.NetworkSharePath
-          FileLogHelper.ConsolidatedInfoLogEntry("Network Shared Location: " + BaseController.UserDataLocation)
+          FileLogHelper.ConsolidatedInfoLogEntry("Network Shared Location: " + BaseController.NetworkSharePath)
         End If
 
         Me.Update()
