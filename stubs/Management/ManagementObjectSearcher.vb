@@ -23,7 +23,7 @@ Public Class ManagementObjectSearcher
                 Line = Line.Trim()
                 If Line.StartsWith("[") Then
                     Section = Line
-                ElseIf Line.Split("="c)(0).Trim().ToLower() = "path" AndAlso Line.Contains("=") Then
+                ElseIf Line.Contains("=") AndAlso Line.Split("="c)(0).Trim().ToLower() = "path" Then
                     SharedPaths(Section) = Line.Substring(Line.IndexOf("="c) + 1).Trim()
                 End If
             Next
