@@ -146,3 +146,24 @@ Public Class UninstallCleanupTests
         Assert.False(Directory.Exists(BaseController.UserDataLocation))
     End Sub
 End Class
+
+Public Class EventLogTests
+    <Fact>
+    Public Sub InformativeModeLogsInformationAndErrorEntries()
+        Dim LogFolder As String = NewTempFolder()
+        Dim Previous As String = Environment.GetEnvironmentVariable("MONO_EVENTLOG_TYPE")
+        Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", "local:" & LogFolder)
+        Try
+            AppConstants.EventLoggerObj.InitializeEventLogger()
+            FileLogHelper.ConsolidatedInfoLogEntry("Information from the test")
+            FileLogHelper.ConsolidatedErrorLogEntry("Error from the test")
+        Finally
+            Environment.SetEnvironmentVariable("MONO_EVENTLOG_TYPE", Previous)
+            AppConstants.EventLoggerObj.InitializeEventLogger()
+        End Try
+
+        Dim Entries As String() = Directory.GetFiles(Path.Combine(LogFolder, "Application"), "*.log").Select(AddressOf File.ReadAllText).ToArray()
+        Assert.Contains(Entries, Function(Entry) Entry.Contains("EntryType: 4") AndAlso Entry.Contains("Information from the test"))
+        Assert.Contains(Entries, Function(Entry) Entry.Contains("EntryType: 1") AndAlso Entry.Contains("Error from the test"))
+    End Sub
+End Class

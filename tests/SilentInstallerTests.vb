@@ -35,6 +35,13 @@ Public Class SilentInstallerTests
         Assert.True(Row(AppConstants.JawsVersoinDetails, "JAWS17")("isChecked"))
         Assert.Equal("101", BaseController.DecodedRegistrationNumber)
         Assert.Equal(Share & "\TypeAbility", BaseController.NetworkSharePath)
+
+        ' The step the install takes after copying and registering the OCX controls.
+        FileLogHelper.WriteTAUserInfoIniFile()
+        Dim UserInfo As String() = File.ReadAllLines(UserInfoFile)
+        Assert.Contains("User = 101", UserInfo)
+        Assert.Contains("InstallType=Network", UserInfo)
+        Assert.Contains("NetworkData=" & Share & "\TypeAbility", UserInfo)
     End Sub
 
     <Fact>
@@ -49,5 +56,11 @@ Public Class SilentInstallerTests
         Assert.False(Row(AppConstants.JawsVersoinDetails, "JAWS17")("isChecked"))
         Assert.Equal("100", BaseController.DecodedRegistrationNumber)
         Assert.Equal(String.Empty, BaseController.NetworkSharePath)
+
+        FileLogHelper.WriteTAUserInfoIniFile()
+        Dim UserInfo As String() = File.ReadAllLines(UserInfoFile)
+        Assert.Contains("MAGUser = 100", UserInfo)
+        Assert.DoesNotContain("User = 100", UserInfo)
+        Assert.Contains("InstallType=StandAlone", UserInfo)
     End Sub
 End Class

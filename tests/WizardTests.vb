@@ -90,6 +90,24 @@ Public Class WizardTests
     End Sub
 
     <Fact>
+    Public Sub FinishScreenTellsSuccessErrorsAndAbort()
+        Open()
+        AppConstants.ErrorsOccured.Clear()
+
+        Wizard.DisplayErrors(False)
+        Assert.Contains("installed successfully on your computer", Wizard.lblFinishHeader.Text)
+        Assert.Equal(String.Empty, Wizard.txtFinishErrors.Text)
+
+        FileLogHelper.ConsolidatedErrorLogEntry("Source folder not found: Content\Sounds")
+        Wizard.DisplayErrors(False)
+        Assert.Contains("installation was completed with some errors", Wizard.lblFinishHeader.Text)
+        Assert.Contains(" - Source folder not found: Content\Sounds", Wizard.txtFinishErrors.Text)
+
+        Wizard.DisplayErrors(True)
+        Assert.Contains("installation aborted by user.", Wizard.lblFinishHeader.Text)
+    End Sub
+
+    <Fact>
     Public Sub BackReturnsFromRegistrationToWelcome()
         Open()
         For Screen As Integer = 1 To 6
