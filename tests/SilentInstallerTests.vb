@@ -63,4 +63,16 @@ Public Class SilentInstallerTests
         Assert.DoesNotContain("User = 100", UserInfo)
         Assert.Contains("InstallType=StandAlone", UserInfo)
     End Sub
+
+    <Fact>
+    Public Sub UserInfoFileIsClosedWhenAKeyFailsToWrite()
+        AppConstants.InstallationType = Nothing
+
+        FileLogHelper.WriteTAUserInfoIniFile()
+
+        AppConstants.InstallationType = "JAWS"
+        Using Exclusive As New FileStream(UserInfoFile, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            Assert.EndsWith("[User Grade]" & Environment.NewLine, New StreamReader(Exclusive).ReadToEnd())
+        End Using
+    End Sub
 End Class

@@ -59,9 +59,10 @@ Public Class FileLogHelper
         End Try
     End Sub
     Public Shared Sub WriteTAUserInfoIniFile()
+        Dim streamWriter As StreamWriter = Nothing
         Try
             ' False overwrites any earlier file, so each install writes it fresh.
-            Dim streamWriter As New StreamWriter(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "TypeAbilityInstaller", "TAUserInfo.ini"), False)
+            streamWriter = New StreamWriter(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "TypeAbilityInstaller", "TAUserInfo.ini"), False)
             streamWriter.WriteLine("[Version]")
             streamWriter.WriteLine("Ver=" & BaseController.TypeAbilityVersion)
             streamWriter.WriteLine("[Common]")
@@ -91,6 +92,10 @@ Public Class FileLogHelper
             AppConstants.EventLoggerObj.WriteInformationEntry("TAUserInfo.ini file created successfully")
         Catch ex As Exception
             AppConstants.EventLoggerObj.WriteErrorEntry("FileLogHelper.WriteTAUserInfoIniFile - Exception:" & ex.ToString())
+        Finally
+            If streamWriter IsNot Nothing Then
+                streamWriter.Close()
+            End If
         End Try
     End Sub
     Public Shared Sub ConsolidatedInfoLogEntry(LogEntry As String)

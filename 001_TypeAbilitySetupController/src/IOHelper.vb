@@ -128,8 +128,8 @@ Public Class IOHelper
                 TargetFilePath = Path.Combine(DestinationFolder, item.Name)
                 FileACLSetting = item.GetAccessControl()
 
-                'GIVE EVERYONE FULL CONTROL
-                FileACLSetting.AddAccessRule(New FileSystemAccessRule(AuthorizePeopleToModifyFile, FileSystemRights.FullControl,
+                'GIVE EVERYONE READ AND EXECUTE
+                FileACLSetting.AddAccessRule(New FileSystemAccessRule(AuthorizePeopleToModifyFile, FileSystemRights.ReadAndExecute,
                                                                       InheritanceFlags.None, PropagationFlags.NoPropagateInherit,
                                                                       AccessControlType.Allow))
 

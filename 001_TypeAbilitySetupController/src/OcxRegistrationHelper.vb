@@ -10,6 +10,7 @@ Public Class OcxRegistrationHelper
             oProcess.StartInfo.CreateNoWindow = False
             oProcess.StartInfo.Arguments = RegisterationParameter
             oProcess.Start()
+            oProcess.Dispose()
 
             FileLogHelper.ConsolidatedInfoLogEntry("Successfully Registered: " & OcxControl & " - Argument: " & RegisterationParameter)
 
