@@ -10,6 +10,7 @@ Public Class CopyProgressForm
     Dim copiedFileCount As Integer = 0
     Dim currentFile As String
     Dim stopFlag As Boolean
+    Dim createdFolders As New List(Of String)
     Private Sub PrepareFilesDataToMove()
         totalFileCount = 0
         ''Prepare the Paths list to be copied.
@@ -45,6 +46,7 @@ Public Class CopyProgressForm
                 Try
                     If Not Directory.Exists(sourceDestination("Destination").ToString()) Then
                         destinationPath = Directory.CreateDirectory(sourceDestination("Destination").ToString())
+                        createdFolders.Add(sourceDestination("Destination").ToString())
                         FileLogHelper.ConsolidatedInfoLogEntry("Created folder: " + sourceDestination("Destination").ToString())
                     Else
                         destinationPath = New DirectoryInfo(sourceDestination("Destination").ToString())
@@ -52,12 +54,12 @@ Public Class CopyProgressForm
                     If sourceDestination("isSystemFolder") = False Then
                         Dim dSec As DirectorySecurity = Directory.GetAccessControl(sourceDestination("Destination").ToString())
                         Dim sid As New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
-                        dSec.AddAccessRule(New FileSystemAccessRule(sid, FileSystemRights.FullControl, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
+                        dSec.AddAccessRule(New FileSystemAccessRule(sid, FileSystemRights.ReadAndExecute, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                         Directory.SetAccessControl(sourceDestination("Destination").ToString(), dSec)
                     End If
                 Catch ex As Exception
 
-                    FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Error Occurred at {0} \r\n {1}", sourceDestination("Destination").ToString(), ex.Message))
+                    FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Error Occurred at {0} " & vbCrLf & " {1}", sourceDestination("Destination").ToString(), ex.Message))
                 End Try
 
                 Dim files As FileInfo() = sourcePath.GetFiles()
@@ -70,7 +72,7 @@ Public Class CopyProgressForm
                     Dim destinationFilePath As String = System.IO.Path.Combine(sourceDestination("Destination").ToString(), item.Name)
                     Try
                         Dim fSec As FileSecurity = item.GetAccessControl()
-                        fSec.AddAccessRule(New FileSystemAccessRule(sid2, FileSystemRights.FullControl, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
+                        fSec.AddAccessRule(New FileSystemAccessRule(sid2, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                         item.CopyTo(destinationFilePath, True)
                         currentFile = ("Copying: " + destinationFilePath)
                         FileLogHelper.WriteLogEntry(currentFile)
@@ -80,7 +82,7 @@ Public Class CopyProgressForm
                         bgWorkerProgress.ReportProgress(copiedFileCount)
                         System.Threading.Thread.Sleep(100)
                     Catch ex As Exception
-                        FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Failed to Copy File {0} into directory {1} \r\n {2}", item.Name, destinationFilePath, ex.Message))
+                        FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Failed to Copy File {0} into directory {1} " & vbCrLf & " {2}", item.Name, destinationFilePath, ex.Message))
                         Throw ex
                     End Try
                 Next
@@ -98,6 +100,8 @@ Public Class CopyProgressForm
     Private Sub bgWorkerProgress_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorkerProgress.RunWorkerCompleted
         If stopFlag Then
             DeleteCopiedFile()
+            Me.DialogResult = Windows.Forms.DialogResult.Abort
+        ElseIf e.Error IsNot Nothing Then
             Me.DialogResult = Windows.Forms.DialogResult.Abort
         Else
             Me.DialogResult = Windows.Forms.DialogResult.OK
@@ -125,15 +129,15 @@ Public Class CopyProgressForm
     Private Sub DeleteCopiedFile()
         Dim _bool As Boolean = Boolean.Parse(ConfigurationManager.AppSettings("DeleteFilesIncaseCancellation"))
         If _bool Then
-            ' To make application more user-friendly,delete all files if operation cancelled.
+            ' To make application more user-friendly,delete the folders the copy created, with their files, if operation cancelled.
             For Each sourceDestination As DataRow In AppConstants.SourceAndDestinationFolders(Application.StartupPath).Rows
                 Try
-                    If Directory.Exists(sourceDestination("Destination").ToString()) Then
+                    If createdFolders.Contains(sourceDestination("Destination").ToString()) AndAlso Directory.Exists(sourceDestination("Destination").ToString()) Then
                         Directory.Delete(sourceDestination("Destination").ToString(), True)
                         FileLogHelper.ConsolidatedInfoLogEntry("Deleted folder: " & sourceDestination("Destination").ToString())
                     End If
                 Catch ex As Exception
-                    FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Error Occurred at {0} \r\n {1}", sourceDestination("Destination").ToString(), ex.Message))
+                    FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Error Occurred at {0} " & vbCrLf & " {1}", sourceDestination("Destination").ToString(), ex.Message))
                     Throw ex
                 End Try
             Next

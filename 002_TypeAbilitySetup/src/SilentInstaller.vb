@@ -109,10 +109,12 @@ Public Class SilentInstaller
 
             Else
                 FileLogHelper.ConsolidatedInfoLogEntry("Installation aborted due to missing Target :" + Installerversion + " at : " + DateTime.Now.ToString())
+                Environment.ExitCode = 1
             End If
 
         Catch ex As Exception
             FileLogHelper.ConsolidatedErrorLogEntry("Silent Installer Main Method Exception: " + ex.ToString())
+            Environment.ExitCode = 1
         End Try
     End Sub
 
@@ -180,11 +182,11 @@ Public Class SilentInstaller
                 End If
                 Dim acl As DirectorySecurity = IO.Directory.GetAccessControl(row("Destination").ToString())
                 Dim everyone As SecurityIdentifier = New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
-                acl.AddAccessRule(New FileSystemAccessRule(everyone, FileSystemRights.FullControl, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
+                acl.AddAccessRule(New FileSystemAccessRule(everyone, FileSystemRights.ReadAndExecute, InheritanceFlags.ContainerInherit Or InheritanceFlags.ObjectInherit, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                 IO.Directory.SetAccessControl(row("Destination").ToString(), acl)
 
             Catch ex As Exception
-                FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Error Occurred at {0} \r\n {1}", row("Destination").ToString(), ex.Message))
+                FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Error Occurred at {0} " & vbCrLf & " {1}", row("Destination").ToString(), ex.Message))
                 Throw ex
             End Try
 
@@ -196,7 +198,7 @@ Public Class SilentInstaller
                 Try
                     Dim fSecurity As FileSecurity
                     fSecurity = sourceFile.GetAccessControl()
-                    fSecurity.AddAccessRule(New FileSystemAccessRule(iSignSid, FileSystemRights.FullControl, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
+                    fSecurity.AddAccessRule(New FileSystemAccessRule(iSignSid, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                     sourceFile.CopyTo(deslocation, True)
                     currentFile = String.Concat("Copying: ", deslocation)
                     FileLogHelper.WriteLogEntry(currentFile)
@@ -204,7 +206,7 @@ Public Class SilentInstaller
                     fi.SetAccessControl(fSecurity)
                     Thread.Sleep(100)
                 Catch ex As Exception
-                    FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Failed to Copy File {0} into directory {1} \r\n {2}", sourceFile.Name, deslocation, ex.Message))
+                    FileLogHelper.ConsolidatedErrorLogEntry(String.Format("Failed to Copy File {0} into directory {1} " & vbCrLf & " {2}", sourceFile.Name, deslocation, ex.Message))
                     Throw ex
                 End Try
             Next

@@ -147,7 +147,8 @@ Public Class WizardForm
 
         ' Option Compare Text makes this "=" case-insensitive. A path that differs from the
         ' default only in letter case counts as unchanged and creates no network share.
-        ' NetworkSharePath is only set here, and only when the path was changed.
+        ' NetworkSharePath is only set here: to the changed path, or back to empty when the
+        ' default is restored.
         If (Not BaseController.UserDataLocation = txtUserDataLocation.Text.Trim) Then
           BaseController.NetworkSharePath = txtUserDataLocation.Text.Trim
           ' EndsWith is the .NET method, so Option Compare Text does not apply and the match is
@@ -159,6 +160,8 @@ Public Class WizardForm
           IOHelper.CreateDirectory(BaseController.NetworkSharePath + "\Student Records")
           txtUserDataLocation.Text = BaseController.NetworkSharePath
           FileLogHelper.ConsolidatedInfoLogEntry("Network Shared Location: " + BaseController.NetworkSharePath)
+        Else
+          BaseController.NetworkSharePath = String.Empty
         End If
 
         Me.Update()
@@ -503,6 +506,7 @@ Public Class WizardForm
   Private Sub AdjustFormSizePerDpiSettings()
     Dim graphics As Graphics = Me.CreateGraphics()
     Dim dpi As Single = graphics.DpiX
+    graphics.Dispose()
     If (dpi = 120) Then
       Me.Height = 650
       Me.Width = 1010
