@@ -46,13 +46,13 @@ Public Class IOHelper
     Public Shared Sub CreateShortcutToDesktop(ByVal AppName As String, ByVal AppLink As String)
         Dim CommonDesktopFolderPath As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
 
-        Using writer As StreamWriter = New StreamWriter(Convert.ToString(CommonDesktopFolderPath + Convert.ToString("\")) & AppName & ".url")
+        Using writer As StreamWriter = New StreamWriter(CommonDesktopFolderPath & "\" & AppName & ".url")
             writer.WriteLine("[InternetShortcut]")
-            writer.WriteLine(Convert.ToString("URL=file:///") + AppLink)
+            writer.WriteLine("URL=file:///" & AppLink)
             writer.WriteLine("IconIndex=0")
 
             Dim Icon As String = AppLink.Replace("\"c, "/"c)
-            writer.WriteLine(Convert.ToString("IconFile=") & Icon)
+            writer.WriteLine("IconFile=" & Icon)
             writer.Flush()
         End Using
 
@@ -195,8 +195,6 @@ Public Class IOHelper
     ''' <remarks></remarks>
     Public Shared Sub CreateApplicationStartMenu(ByVal TargetDirectory As String, ByVal AppDirectory As String, ByVal UserDirectory As String)
         Try
-            Dim ExecutingDirectory As String = TargetDirectory
-
             'Get the start menu path
             Dim StartupFolderPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonStartMenu), "Programs", "TypeAbility4")
 

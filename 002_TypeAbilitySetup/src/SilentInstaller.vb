@@ -40,11 +40,11 @@ Public Class SilentInstaller
             IOHelper.CreateDirectory(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "TypeAbilityInstaller"))
             FileLogHelper.InitializeLogFile()
             OperatingSystemHelper.GetSystemVariables()
-            Dim Installerversion As String = cmdArgs.CommandLine(0).ToString()
-            Dim regNumber As String = cmdArgs.CommandLine(1).ToString()
+            Dim Installerversion As String = cmdArgs.CommandLine(0)
+            Dim regNumber As String = cmdArgs.CommandLine(1)
             Dim networkSharePath As String = BaseController.UserDataLocation
             If (cmdArgs.CommandLine.Count > 2) Then
-                networkSharePath = cmdArgs.CommandLine(2).ToString()
+                networkSharePath = cmdArgs.CommandLine(2)
             End If
             If (Installerversion.ToLower.Contains("jaws")) Then
                 RegistryHelper.GetInstalledJawsVersions(Integer.Parse(ConfigurationManager.AppSettings("MaxJawVersionDisplayCount")))

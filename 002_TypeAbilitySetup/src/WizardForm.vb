@@ -268,7 +268,7 @@ Public Class WizardForm
     If AppConstants.ErrorsOccured.Count > 0 Then
       txtFinishErrors.Text = "TypeAbility " + BaseController.TypeAbilityVersion + " installed but following error(s) occurred:"
       For Each errorStr As String In AppConstants.ErrorsOccured
-        txtFinishErrors.Text += Convert.ToString(" - ") + errorStr + Environment.NewLine
+        txtFinishErrors.Text += " - " + errorStr + Environment.NewLine
       Next
     End If
     If isSetupAborted Then
