@@ -15,7 +15,7 @@ Public Class AppConstants
             ' Rebuilt only when missing or emptied, and a rebuild resets every isInstalled and
             ' isChecked flag to False. BaseController.CommonApplicationDataLocationOnly must be
             ' set before the first read, because Path.Combine throws on a null argument.
-            If _JawsVersoinDetails Is Nothing OrElse (_JawsVersoinDetails IsNot Nothing AndAlso _JawsVersoinDetails.Rows.Count <= 0) Then
+            If _JawsVersoinDetails Is Nothing OrElse _JawsVersoinDetails.Rows.Count <= 0 Then
                 _JawsVersoinDetails = New DataTable
                 _JawsVersoinDetails.Columns.Add("Name", GetType(String))
                 _JawsVersoinDetails.Columns.Add("RegKey", GetType(String))
@@ -55,7 +55,7 @@ Public Class AppConstants
     ''' </summary>
     Public Shared ReadOnly Property SourceAndDestinationFolders(ByVal StartupPath As String) As DataTable
         Get
-            If _SourceAndDestinationFolders Is Nothing OrElse (_SourceAndDestinationFolders IsNot Nothing AndAlso _SourceAndDestinationFolders.Rows.Count <= 0) Then
+            If _SourceAndDestinationFolders Is Nothing OrElse _SourceAndDestinationFolders.Rows.Count <= 0 Then
                 _SourceAndDestinationFolders = New DataTable
                 _SourceAndDestinationFolders.Columns.Add("Source", GetType(String))
                 _SourceAndDestinationFolders.Columns.Add("Destination", GetType(String))
@@ -78,13 +78,13 @@ Public Class AppConstants
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ScriptsForJaws\v16\Scripts\bin", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu"), False)
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ScriptsForJaws\v16\Scripts\enu", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu"), False)
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ScriptsForJaws\v16\Settings\enu", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu"), False)
-                            _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\Sounds", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu" & "\SOUNDS"), False)
+                            _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\Sounds", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu\SOUNDS"), False)
                         Else
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ProgramFilesJaws", BaseController.ProgramFilesLocation, False)
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ScriptsForJaws\v17\Scripts\bin", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString() & "\Scripts"), False)
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ScriptsForJaws\v17\Scripts\enu", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\Scripts\enu"), False)
                             _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\ScriptsForJaws\v17\Settings\enu", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu"), False)
-                            _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\Sounds", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu" & "\SOUNDS"), False)
+                            _SourceAndDestinationFolders.Rows.Add(StartupPath & "\Content\Sounds", Path.Combine(BaseController.CommonApplicationDataLocationOnly, JawsVersion("Path").ToString & "\SETTINGS\enu\SOUNDS"), False)
                         End If
                     End If
                 Next
@@ -120,7 +120,7 @@ Public Class AppConstants
         Get
             ' An empty list is replaced on each read, but the new instance is stored before it is
             ' returned, so an Add on the result is kept.
-            If _ErrorsOccured Is Nothing OrElse (_ErrorsOccured IsNot Nothing AndAlso _ErrorsOccured.Count <= 0) Then
+            If _ErrorsOccured Is Nothing OrElse _ErrorsOccured.Count <= 0 Then
                 _ErrorsOccured = New List(Of String)()
             End If
             Return _ErrorsOccured
@@ -146,7 +146,7 @@ Public Class AppConstants
         Get
             ' Same rebuild rule as JawsVersoinDetails, so a rebuild clears isInstalled and
             ' isChecked. Path here already includes SETTINGS\enu, unlike the screen-reader rows.
-            If _MagicVersionDetails Is Nothing OrElse (_MagicVersionDetails IsNot Nothing AndAlso _MagicVersionDetails.Rows.Count <= 0) Then
+            If _MagicVersionDetails Is Nothing OrElse _MagicVersionDetails.Rows.Count <= 0 Then
                 _MagicVersionDetails = New DataTable
                 _MagicVersionDetails.Columns.Add("Name", GetType(String))
                 _MagicVersionDetails.Columns.Add("RegKey", GetType(String))
