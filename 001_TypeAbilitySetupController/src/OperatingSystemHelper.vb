@@ -117,14 +117,14 @@ Public Class OperatingSystemHelper
             ' Windows XP is internal v5.1
             ' Windows Vista is internal v6.0
 
-            Select Case vs.Major - 3
-                Case 0 : osName = "NT 3.51" 'Windows NT (major=3,minor=51)
-                Case 1 : osName = "NT 4.0" 'Windows NT (major=4,minor=0)
+            Select Case vs.Major
+                Case 3 : osName = "NT 3.51" 'Windows NT (major=3,minor=51)
+                Case 4 : osName = "NT 4.0" 'Windows NT (major=4,minor=0)
 
-                Case 2 'Windows XP or Windows 2000
+                Case 5 'Windows XP or Windows 2000
                     If vs.Minor = 0 Then : osName = "2000" : Else : osName = "XP" : End If
 
-                Case 3
+                Case 6
                     ' Windows Vista, Windows 7, Windows 8 or Windows 8.1
                     Select Case vs.Minor
                         Case 0
@@ -142,7 +142,7 @@ Public Class OperatingSystemHelper
 
                     End Select
 
-                Case 7 'Windows 10
+                Case 10 'Windows 10
                     osName = "10"
 
             End Select
