@@ -5,7 +5,7 @@ Public Class FileLogHelper
     ''' Per-user roaming AppData. StreamWriter does not create folders, so the TypeAbilityInstaller
     ''' folder must exist, or every write fails into the event log.
     ''' </summary>
-    Private Shared _logFIleName As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "TypeAbilityInstaller", "INSTALL.log")
+    Private Shared _logFileName As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "TypeAbilityInstaller", "INSTALL.log")
 
     ''' <summary>
     ''' Opens and closes the file for each entry so every line reaches disk at once. Failures go to
@@ -15,7 +15,7 @@ Public Class FileLogHelper
         Dim streamWriter As StreamWriter = Nothing
         Try
             'open the file in appendmode
-            streamWriter = New StreamWriter(_logFIleName, True)
+            streamWriter = New StreamWriter(_logFileName, True)
             streamWriter.WriteLine(LogEntry)
         Catch ex As Exception
             AppConstants.EventLoggerObj.WriteErrorEntry("FileLogHelper.WriteLogEntry - Exception:" & ex.ToString())
@@ -33,7 +33,7 @@ Public Class FileLogHelper
         Dim streamWriter As StreamWriter = Nothing
         Try
             'open the file in appendmode
-            streamWriter = New StreamWriter(_logFIleName, True)
+            streamWriter = New StreamWriter(_logFileName, True)
             For Each LogEntry As String In LogEntries
                 streamWriter.WriteLine(LogEntry)
             Next
@@ -49,7 +49,7 @@ Public Class FileLogHelper
         Try
             ' Append mode keeps earlier runs, and the timestamped header marks where this run
             ' begins.
-            Dim streamWriter As New StreamWriter(_logFIleName, True)
+            Dim streamWriter As New StreamWriter(_logFileName, True)
             streamWriter.WriteLine("TypeAbility Installation Started " & DateTime.Now.ToString())
             streamWriter.Close()
 

@@ -63,7 +63,7 @@ Public Class CopyProgressForm
                 End Try
 
                 Dim files As FileInfo() = sourcePath.GetFiles()
-                Dim sid2 As New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
+                Dim everyoneSid As New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
                 For Each item As FileInfo In files
                     If stopFlag Then
                         bgWorkerProgress.CancelAsync()
@@ -72,7 +72,7 @@ Public Class CopyProgressForm
                     Dim destinationFilePath As String = System.IO.Path.Combine(sourceDestination("Destination").ToString(), item.Name)
                     Try
                         Dim fSec As FileSecurity = item.GetAccessControl()
-                        fSec.AddAccessRule(New FileSystemAccessRule(sid2, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
+                        fSec.AddAccessRule(New FileSystemAccessRule(everyoneSid, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                         item.CopyTo(destinationFilePath, True)
                         currentFile = ("Copying: " + destinationFilePath)
                         FileLogHelper.WriteLogEntry(currentFile)
@@ -127,8 +127,8 @@ Public Class CopyProgressForm
     End Sub
 
     Private Sub DeleteCopiedFile()
-        Dim _bool As Boolean = Boolean.Parse(ConfigurationManager.AppSettings("DeleteFilesIncaseCancellation"))
-        If _bool Then
+        Dim deleteFiles As Boolean = Boolean.Parse(ConfigurationManager.AppSettings("DeleteFilesIncaseCancellation"))
+        If deleteFiles Then
             ' To make application more user-friendly,delete the folders the copy created, with their files, if operation cancelled.
             For Each sourceDestination As DataRow In AppConstants.SourceAndDestinationFolders(Application.StartupPath).Rows
                 Try

@@ -192,13 +192,13 @@ Public Class SilentInstaller
 
             Dim sourceFiles = srcDir.GetFiles()
             Dim deslocation As String
-            Dim iSignSid As SecurityIdentifier = New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
+            Dim everyoneSid As SecurityIdentifier = New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
             For Each sourceFile As IO.FileInfo In sourceFiles
                 deslocation = IO.Path.Combine(row("Destination").ToString(), sourceFile.Name)
                 Try
                     Dim fSecurity As FileSecurity
                     fSecurity = sourceFile.GetAccessControl()
-                    fSecurity.AddAccessRule(New FileSystemAccessRule(iSignSid, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
+                    fSecurity.AddAccessRule(New FileSystemAccessRule(everyoneSid, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                     sourceFile.CopyTo(deslocation, True)
                     currentFile = String.Concat("Copying: ", deslocation)
                     FileLogHelper.WriteLogEntry(currentFile)
