@@ -74,7 +74,7 @@ Public Class CopyProgressForm
                         Dim fSec As FileSecurity = item.GetAccessControl()
                         fSec.AddAccessRule(New FileSystemAccessRule(everyoneSid, FileSystemRights.ReadAndExecute, InheritanceFlags.None, PropagationFlags.NoPropagateInherit, AccessControlType.Allow))
                         item.CopyTo(destinationFilePath, True)
-                        currentFile = ("Copying: " + destinationFilePath)
+                        currentFile = "Copying: " + destinationFilePath
                         FileLogHelper.WriteLogEntry(currentFile)
                         Dim FI As New FileInfo(destinationFilePath)
                         FI.SetAccessControl(fSec)

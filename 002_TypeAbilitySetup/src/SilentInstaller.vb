@@ -100,8 +100,6 @@ Public Class SilentInstaller
                 ' Copy files to Start Menu
                 If BaseController.OSVersion <> "8" Then
                     IOHelper.CreateApplicationStartMenu(Environment.GetFolderPath(Environment.SpecialFolder.CommonProgramFiles), BaseController.ProgramFilesLocation, BaseController.UserDataLocation)
-                Else
-
                 End If
 
                 ' Add Information In Add/Remove Programms

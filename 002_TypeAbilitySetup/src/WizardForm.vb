@@ -518,9 +518,9 @@ Public Class WizardForm
     CurrentState = "pnl1Welcome"
     ' Each radio caption is set right after its own version file is read. The order of these pairs
     ' matters.
-    Controller.IOHelper.GetTypeAbilityVersion(IO.Path.Combine(Application.StartupPath, "Content\ProgramFilesMagic\VersionInfo.ini"))
+    IOHelper.GetTypeAbilityVersion(IO.Path.Combine(Application.StartupPath, "Content\ProgramFilesMagic\VersionInfo.ini"))
     rdoMagic.Text = "MAGic" + " - TypeAbility " + BaseController.TypeAbilityVersion + " for MAGic 10.5 and Above"
-    Controller.IOHelper.GetTypeAbilityVersion(IO.Path.Combine(Application.StartupPath, "Content\ProgramFilesJaws\VersionInfo.ini"))
+    IOHelper.GetTypeAbilityVersion(IO.Path.Combine(Application.StartupPath, "Content\ProgramFilesJaws\VersionInfo.ini"))
     rdoJaws.Text = "JAWS" + " - TypeAbility " + BaseController.TypeAbilityVersion + " for JAWS 8.0 and Above"
     isSuccessfulInstallation = False
     btnBack.Enabled = False
